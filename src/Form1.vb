@@ -148,4 +148,10 @@ Public Class Form1
 
     End Sub
 
+    'MenuItem6 exit code
+
+    Private Sub MenuItem6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
+        Me.Close()
+    End Sub
+
 End Class
