@@ -54,19 +54,23 @@ Public Class Form1
         If IsSelected = 1 Or e.State = 1 Then
 
             backcolor = Color.FromArgb(138, 134, 122)
-            With e.Graphics
-                .FillRectangle(New SolidBrush(HighLightItemColor), e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
-                .DrawRectangle(New Pen(Color.FromArgb(49, 106, 197)), e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height - 1)
-                .DrawString(sender.text, New Font("Tahoma", 10, FontStyle.Regular), New SolidBrush(Color.Black), e.Bounds.X + 5, e.Bounds.Y)
-            End With
+            Using BackBrush As New SolidBrush(HighLightItemColor), BordPen As New Pen(Color.FromArgb(49, 106, 197)), TextFont As New Font("Tahoma", 10, FontStyle.Regular), TextBrush As New SolidBrush(Color.Black)
+                With e.Graphics
+                    .FillRectangle(BackBrush, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+                    .DrawRectangle(BordPen, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height - 1)
+                    .DrawString(sender.text, TextFont, TextBrush, e.Bounds.X + 5, e.Bounds.Y)
+                End With
+            End Using
 
         Else
 
             backcolor = Color.FromArgb(236, 233, 216)
             bord = e.Graphics
-            bord.FillRectangle(New SolidBrush(backcolor), e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
-            bord.DrawRectangle(New Pen(backcolor), e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height - 1)
-            bord.DrawString(sender.text, New Font("Tahoma", 10, FontStyle.Regular), New SolidBrush(Color.Black), e.Bounds.X + 5, e.Bounds.Y)
+            Using BackBrush As New SolidBrush(backcolor), BordPen As New Pen(backcolor), TextFont As New Font("Tahoma", 10, FontStyle.Regular), TextBrush As New SolidBrush(Color.Black)
+                bord.FillRectangle(BackBrush, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+                bord.DrawRectangle(BordPen, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height - 1)
+                bord.DrawString(sender.text, TextFont, TextBrush, e.Bounds.X + 5, e.Bounds.Y)
+            End Using
 
         End If
 
@@ -94,20 +98,23 @@ Public Class Form1
             BordC = Color.FromArgb(49, 106, 197)
             Item = 0
 
-            With e.Graphics
-                .FillRectangle(New SolidBrush(backcolor), e.Bounds.X + 1, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
-                ' DrawRectangle covers one extra pixel, so X+1 with Width-2 ends at X+Width-1,
-                ' inside the item.
-                .DrawRectangle(New Pen(BordC), e.Bounds.X + 1, e.Bounds.Y, e.Bounds.Width - 2, e.Bounds.Height - 1)
-                ' Text and shortcut sit at fixed x 35 and 120, not offsets from Bounds.X, within
-                ' the 150 wide item.
-                .DrawString(sender.text, New Font("Tahoma", 10), New SolidBrush(ForeC), 35, e.Bounds.Y + 5)
-                ' Shortcut.ToString gives the enum name, so CtrlN shows as "CtrlN".
-                .DrawString(sender.Shortcut.ToString(), New Font("Tahoma", 10, FontStyle.Regular), New SolidBrush(ForeC), 120, e.Bounds.Y + 5)
-                ' Index 0 is the selected icon and 1 the normal one for every item, so ImageList1
-                ' must hold at least two images.
-                .DrawImage(Me.ImageList1.Images(Item), e.Bounds.X + 7, e.Bounds.Y + 5)
-            End With
+            ' Images(Item) hands out a new copy of the icon, so it is disposed with the brushes.
+            Using BackBrush As New SolidBrush(backcolor), BordPen As New Pen(BordC), TextFont As New Font("Tahoma", 10), TextBrush As New SolidBrush(ForeC), ItemIcon As Image = Me.ImageList1.Images(Item)
+                With e.Graphics
+                    .FillRectangle(BackBrush, e.Bounds.X + 1, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+                    ' DrawRectangle covers one extra pixel, so X+1 with Width-2 ends at X+Width-1,
+                    ' inside the item.
+                    .DrawRectangle(BordPen, e.Bounds.X + 1, e.Bounds.Y, e.Bounds.Width - 2, e.Bounds.Height - 1)
+                    ' Text and shortcut sit at fixed x 35 and 120, not offsets from Bounds.X, within
+                    ' the 150 wide item.
+                    .DrawString(sender.text, TextFont, TextBrush, 35, e.Bounds.Y + 5)
+                    ' Shortcut.ToString gives the enum name, so CtrlN shows as "CtrlN".
+                    .DrawString(sender.Shortcut.ToString(), TextFont, TextBrush, 120, e.Bounds.Y + 5)
+                    ' Index 0 is the selected icon and 1 the normal one for every item, so ImageList1
+                    ' must hold at least two images.
+                    .DrawImage(ItemIcon, e.Bounds.X + 7, e.Bounds.Y + 5)
+                End With
+            End Using
 
         Else
 
@@ -116,14 +123,16 @@ Public Class Form1
             BordC = backcolor
             Item = 1
 
-            With e.Graphics
-                .FillRectangle(New SolidBrush(backcolor), e.Bounds.X + 1, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
-                .FillRectangle(New SolidBrush(MyGray), e.Bounds.X, e.Bounds.Y, e.Bounds.X + 32, e.Bounds.Height)
-                .DrawRectangle(New Pen(BordC), e.Bounds.X + 32, e.Bounds.Y, e.Bounds.Width - 33, e.Bounds.Height - 1)
-                .DrawString(sender.text, New Font("Tahoma", 10), New SolidBrush(ForeC), 35, e.Bounds.Y + 5)
-                .DrawString(sender.Shortcut.ToString(), New Font("Tahoma", 10, FontStyle.Regular), New SolidBrush(ForeC), 120, e.Bounds.Y + 5)
-                .DrawImage(Me.ImageList1.Images(Item), e.Bounds.X + 7, e.Bounds.Y + 5)
-            End With
+            Using BackBrush As New SolidBrush(backcolor), GrayBrush As New SolidBrush(MyGray), BordPen As New Pen(BordC), TextFont As New Font("Tahoma", 10), TextBrush As New SolidBrush(ForeC), ItemIcon As Image = Me.ImageList1.Images(Item)
+                With e.Graphics
+                    .FillRectangle(BackBrush, e.Bounds.X + 1, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+                    .FillRectangle(GrayBrush, e.Bounds.X, e.Bounds.Y, e.Bounds.X + 32, e.Bounds.Height)
+                    .DrawRectangle(BordPen, e.Bounds.X + 32, e.Bounds.Y, e.Bounds.Width - 33, e.Bounds.Height - 1)
+                    .DrawString(sender.text, TextFont, TextBrush, 35, e.Bounds.Y + 5)
+                    .DrawString(sender.Shortcut.ToString(), TextFont, TextBrush, 120, e.Bounds.Y + 5)
+                    .DrawImage(ItemIcon, e.Bounds.X + 7, e.Bounds.Y + 5)
+                End With
+            End Using
 
         End If
 
@@ -137,14 +146,16 @@ Public Class Form1
     End Sub
 
     Private Sub MenuItem5_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles MenuItem5.DrawItem
-        With e.Graphics
-            .FillRectangle(New SolidBrush(NormalItemColor), e.Bounds.X + 36, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
-            ' White at Y+6 under gray at Y+5 makes a two-tone line in the middle of the 10 pixel
-            ' separator.
-            .DrawLine(New Pen(Color.White), e.Bounds.X + 36, e.Bounds.Y + 6, e.Bounds.Width, e.Bounds.Y + 6)
-            .FillRectangle(New SolidBrush(MyGray), e.Bounds.X, e.Bounds.Y, e.Bounds.X + 32, e.Bounds.Height)
-            .DrawLine(New Pen(Color.FromArgb(239, 237, 222)), e.Bounds.X + 36, e.Bounds.Y + 5, e.Bounds.Width, e.Bounds.Y + 5)
-        End With
+        Using BackBrush As New SolidBrush(NormalItemColor), WhitePen As New Pen(Color.White), GrayBrush As New SolidBrush(MyGray), GrayPen As New Pen(Color.FromArgb(239, 237, 222))
+            With e.Graphics
+                .FillRectangle(BackBrush, e.Bounds.X + 36, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+                ' White at Y+6 under gray at Y+5 makes a two-tone line in the middle of the 10 pixel
+                ' separator.
+                .DrawLine(WhitePen, e.Bounds.X + 36, e.Bounds.Y + 6, e.Bounds.Width, e.Bounds.Y + 6)
+                .FillRectangle(GrayBrush, e.Bounds.X, e.Bounds.Y, e.Bounds.X + 32, e.Bounds.Height)
+                .DrawLine(GrayPen, e.Bounds.X + 36, e.Bounds.Y + 5, e.Bounds.Width, e.Bounds.Y + 5)
+            End With
+        End Using
 
     End Sub
 
