@@ -146,7 +146,7 @@ Public Class Form1
     End Sub
 
     Private Sub MenuItem5_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles MenuItem5.DrawItem
-        Using BackBrush As New SolidBrush(NormalItemColor), WhitePen As New Pen(Color.White), GrayBrush As New SolidBrush(MyGray), GrayPen As New Pen(Color.FromArgb(239, 237, 222))
+        Using BackBrush As New SolidBrush(NormalItemColor), WhitePen As New Pen(Color.White), GrayBrush As New SolidBrush(MyGray), GrayPen As New Pen(MyGray)
             With e.Graphics
                 .FillRectangle(BackBrush, e.Bounds.X + 36, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
                 ' White at Y+6 under gray at Y+5 makes a two-tone line in the middle of the 10 pixel
